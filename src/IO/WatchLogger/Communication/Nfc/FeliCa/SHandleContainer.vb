@@ -1,0 +1,48 @@
+Option Explicit On
+
+Imports System.Runtime.InteropServices
+Imports WlaSystem.IO.WatchLogger.Communication.Nfc
+
+Namespace IO.WatchLogger.Communication.Nfc.FeliCa
+
+#Region "フェリカライブラリ DLL 構造体"
+
+#Region "－－FeliCaLib内で使用する構造体－－"
+
+#End Region
+
+#End Region ' フェリカライブラリ DLL 構造体
+
+End Namespace
+
+''' <summary>
+''' Holds the pinned handles for the reader calls as shared fields, one set for the whole process.
+''' FreeHandle checks IsAllocated, so calling it when nothing is pinned does nothing.
+''' </summary>
+Friend Class SHandleContainer
+
+#Region "フィールド"
+
+    Public Shared gchSystemCode As GCHandle 'システムコードを処理するハンドル
+    Public Shared gchCardIdm As GCHandle 'カードのIDmを取得するハンドル
+    Public Shared gchCardPmm As GCHandle 'カードのPmmを取得するハンドル
+
+#End Region
+
+#Region "メソッド"
+
+    ''' <summary>
+    ''' GCHandleの解放処理
+    ''' </summary>
+    Public Shared Sub FreeHandle()
+
+        'GCHandleの解放処理
+        If gchSystemCode.IsAllocated Then gchSystemCode.Free()
+        If gchCardIdm.IsAllocated Then gchCardIdm.Free()
+        If gchCardPmm.IsAllocated Then gchCardPmm.Free()
+
+    End Sub
+
+#End Region
+
+End Class
