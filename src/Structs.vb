@@ -176,7 +176,7 @@ Public Structure StructurePolling
 	''' <summary>
 	''' システムコード
 	''' </summary>
-	Dim lngSystemCode As Integer
+	Dim lngSystemCode As IntPtr
 
 	''' <summary>
 	''' タイムスロット
@@ -360,15 +360,15 @@ End Structure
 Public Structure StructureCardInformation
 	''' <summary>
 	''' VB structures lay out their fields in declared order, so reordering these fields or changing
-	''' their types changes the layout. The lng prefix does not mean Long: in VB.NET Long is 64
-	''' bits, and this field is a 32-bit Integer.
+	''' their types changes the layout. The lng prefix does not mean Long: this field is an IntPtr,
+	''' the address of the IDm buffer, as wide as a pointer of the process.
 	''' </summary>
-	Dim lngCardIdm As Integer
+	Dim lngCardIdm As IntPtr
 	''' <summary>
 	''' Both fields are 0 when the structure is declared without assignment. A zero here can
 	''' therefore also mean the field was never filled.
 	''' </summary>
-	Dim lngCardPmm As Integer
+	Dim lngCardPmm As IntPtr
 End Structure
 
 ''' <summary>

@@ -127,17 +127,15 @@ Public Class CPaSoRiController : Inherits MarshalByRefObject
                 ''----------
                 ' ポーリング
                 SHandleContainer.gchSystemCode = GCHandle.Alloc(New Byte() {&HFFS, &HFFS}, GCHandleType.Pinned)
-                ' The structures hold 32-bit addresses from ToInt32, so this path assumes a 32-bit
-                ' process.
-                objStructurePolling.lngSystemCode = SHandleContainer.gchSystemCode.AddrOfPinnedObject.ToInt32()
+                objStructurePolling.lngSystemCode = SHandleContainer.gchSystemCode.AddrOfPinnedObject()
                 objStructurePolling.bytTimeSlot = &H0S       ' 最初に見つかったカードの情報を返す
 
 
                 ' カード情報取得
                 SHandleContainer.gchCardIdm = GCHandle.Alloc(bytCardIdm, GCHandleType.Pinned)
-                objStructureCardInformation.lngCardIdm = SHandleContainer.gchCardIdm.AddrOfPinnedObject.ToInt32()
+                objStructureCardInformation.lngCardIdm = SHandleContainer.gchCardIdm.AddrOfPinnedObject()
                 SHandleContainer.gchCardPmm = GCHandle.Alloc(bytCardPmm, GCHandleType.Pinned)
-                objStructureCardInformation.lngCardPmm = SHandleContainer.gchCardPmm.AddrOfPinnedObject.ToInt32()
+                objStructureCardInformation.lngCardPmm = SHandleContainer.gchCardPmm.AddrOfPinnedObject()
 
 
                 ' ポーリング & カード情報取得
