@@ -62,6 +62,7 @@ Public Class CEventLogger : Inherits MarshalByRefObject
         ' When the Eventlog service is not running, nothing is written and no error is raised.
         If (objSrvc.GetStatus() = DalrivoWlaServiceStatus.Running) Then
 
+            If (LogName <> "") Then mstrLogName = LogName
             If (mstrLogName = "") Then mstrLogName = cstrLogName
             If (SourceName = "") Then SourceName = "不明"
 
