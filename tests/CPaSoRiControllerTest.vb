@@ -8,18 +8,9 @@ Imports Xunit
 ''' </summary>
 Public Class CPaSoRiControllerTest
 
-    ''' <summary>
-    ''' カードを1行ずつ書いたリーダーファイルを作り、FELICA_READERで指す
-    ''' </summary>
-    Private Shared Sub ConnectReader(ByVal ParamArray Cards() As String)
-        Dim strReader As String = Path.GetTempFileName()
-        File.WriteAllLines(strReader, Cards)
-        Environment.SetEnvironmentVariable("FELICA_READER", strReader)
-    End Sub
-
     <Fact>
     Public Sub IsPaSoRiExistFollowsReaderFile()
-        ConnectReader()
+        PointAtNewFile("FELICA_READER")
         Assert.True(New CPaSoRiController().IsPaSoRiExist())
 
         Environment.SetEnvironmentVariable("FELICA_READER", Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()))
@@ -28,7 +19,7 @@ Public Class CPaSoRiControllerTest
 
     <Fact>
     Public Sub GetIDmReadsFirstCardOnReader()
-        ConnectReader("0123456789ABCDEF 00F1000000014300", "", "1111111111111111 2222222222222222")
+        PointAtNewFile("FELICA_READER", "0123456789ABCDEF 00F1000000014300", "", "1111111111111111 2222222222222222")
 
         Dim objCard As CNfcCard = New CPaSoRiController().GetIDm()
 
@@ -40,7 +31,7 @@ Public Class CPaSoRiControllerTest
 
     <Fact>
     Public Sub GetIDmReportsMissingCardAndMissingReader()
-        ConnectReader()
+        PointAtNewFile("FELICA_READER")
         Assert.Equal(CNfcCard.DalrivoICCardStatus.CardNotFound, New CPaSoRiController().GetIDm().ICCardStatus)
 
         Environment.SetEnvironmentVariable("FELICA_READER", Nothing)

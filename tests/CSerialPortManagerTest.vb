@@ -9,27 +9,18 @@ Public Class CSerialPortManagerTest
 
     Private Const cstrPortsClass As String = "{4D36E978-E325-11CE-BFC1-08002BE10318}"
 
-    ''' <summary>
-    ''' デバイス表(ClassGuid、DeviceID、Nameのタブ区切り)を作り、PNP_DEVICESで指す
-    ''' </summary>
-    Private Shared Sub ConnectDevices(ByVal ParamArray Devices() As String)
-        Dim strTable As String = Path.GetTempFileName()
-        File.WriteAllLines(strTable, Devices)
-        Environment.SetEnvironmentVariable("PNP_DEVICES", strTable)
-    End Sub
-
     <Fact>
     Public Sub GetSerialPortGivesComNumberOfFtdiDevice()
-        ConnectDevices(cstrPortsClass & vbTab & "ACPI\PNP0501\1" & vbTab & "Communications Port (COM1)",
-                       cstrPortsClass & vbTab & "FTDIBUS\VID_0403+PID_6001+A5XK3RJTA\0000" & vbTab & "USB Serial Port (COM7)")
+        PointAtNewFile("PNP_DEVICES", cstrPortsClass & vbTab & "ACPI\PNP0501\1" & vbTab & "Communications Port (COM1)",
+                                      cstrPortsClass & vbTab & "FTDIBUS\VID_0403+PID_6001+A5XK3RJTA\0000" & vbTab & "USB Serial Port (COM7)")
 
         Assert.Equal(7, New CSerialPortManager().GetSerialPort())
     End Sub
 
     <Fact>
     Public Sub GetSerialPortGivesZeroWithoutFtdiDeviceInPortsClass()
-        ConnectDevices("{36FC9E60-C465-11CF-8056-444553540000}" & vbTab & "FTDIBUS\VID_0403+PID_6001+A5XK3RJTA\0000" & vbTab & "USB Serial Port (COM3)",
-                       cstrPortsClass & vbTab & "ACPI\PNP0501\1" & vbTab & "Communications Port (COM1)")
+        PointAtNewFile("PNP_DEVICES", "{36FC9E60-C465-11CF-8056-444553540000}" & vbTab & "FTDIBUS\VID_0403+PID_6001+A5XK3RJTA\0000" & vbTab & "USB Serial Port (COM3)",
+                                      cstrPortsClass & vbTab & "ACPI\PNP0501\1" & vbTab & "Communications Port (COM1)")
 
         Assert.Equal(0, New CSerialPortManager().GetSerialPort())
     End Sub
