@@ -1,3 +1,4 @@
+Imports System.IO
 Imports WlaSystem.PlugIn.Common
 Imports Xunit
 
@@ -26,12 +27,26 @@ Public Class CPlugInInterfaceManagerTest
 
         Dim objPlugIn As CPlugInInterface = Assert.Single(objManager.GetPlugins())
         Assert.Equal(GetType(CTestPlugIn).FullName, objPlugIn.ClassName)
-        Assert.Equal("./WlaSystem.Tests.dll", objPlugIn.Location)
+        Assert.Equal(GetType(CTestPlugIn).Assembly.Location, objPlugIn.Location)
 
         Dim objParent As Object = "parent"
         objPlugIn.CreateInstance().ShowSubMenu(objParent)
         Assert.Same(objParent, CTestPlugIn.MdiParent)
         Assert.True(objManager.IsPlugInExist())
+    End Sub
+
+    <Fact>
+    Public Sub PlugInIsCreatedFromAnotherWorkingDirectory()
+        Dim strCurrent As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = Path.GetTempPath()
+        Try
+            Dim objManager As New CPlugInInterfaceManager()
+
+            Assert.NotNull(Assert.Single(objManager.GetPlugins()).CreateInstance())
+            Assert.True(objManager.IsPlugInExist())
+        Finally
+            Environment.CurrentDirectory = strCurrent
+        End Try
     End Sub
 
 End Class

@@ -92,10 +92,9 @@ Public Class CPlugInInterfaceManager
                             (typ.IsPublic) AndAlso _
                             (Not typ.IsAbstract) AndAlso _
                             (typ.GetInterface(interfaceName) IsNot Nothing)) Then
-                            ' Stored as a path starting with "." by replacing the folder part, so
-                            ' CreateInstance resolves it against the current directory at that
-                            ' time.
-                            list.Add(New CPlugInInterface(dllName.Replace(pluginFolder, "."), typ.FullName))
+                            ' Stored as the full path, so CreateInstance finds it whatever the
+                            ' current directory is.
+                            list.Add(New CPlugInInterface(dllName, typ.FullName))
                         End If
                     Next typ
                 Catch
