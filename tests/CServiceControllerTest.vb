@@ -31,6 +31,22 @@ Public Class CServiceControllerTest
         End Using
     End Sub
 
+    ''' <summary>
+    ''' 読み取り専用のサービスファイルは開始に失敗するサービス、停止しないサービス
+    ''' </summary>
+    <Fact>
+    Public Sub ServiceControllerGivesUpOnServiceThatDoesNotAnswer()
+        For Each objCase In {Tuple.Create("Stopped", DalrivoWlaServiceControl.ServiceStart), Tuple.Create("Running", DalrivoWlaServiceControl.ServiceStop)}
+            InstallService("WlaTestService", objCase.Item1)
+            File.SetAttributes(Path.Combine(Environment.GetEnvironmentVariable("SERVICES_DIR"), "WlaTestService"), FileAttributes.ReadOnly)
+
+            Using objService As New CServiceController("WlaTestService")
+                Assert.Throws(Of CException)(Sub() objService.ServiceController(objCase.Item2))
+                Assert.Equal(objCase.Item1, objService.GetStatus().ToString())
+            End Using
+        Next
+    End Sub
+
     <Fact>
     Public Sub ServiceControllerOfUnknownServiceThrowsCException()
         InstallService("WlaTestService", "Stopped")

@@ -1,7 +1,8 @@
 ' Stand-in for the Windows service control manager behind System.ServiceProcess.ServiceController,
 ' which Mono leaves unimplemented on Linux. Only the members that CServiceController calls.
 ' Services are files in the folder named by the environment variable SERVICES_DIR: one file a
-' service, named after it, holding its status name (Running, Stopped, ...).
+' service, named after it, holding its status name (Running, Stopped, ...). A read-only file is a
+' service that does not answer Start or Stop (it fails to start, or will not stop): its status stays.
 
 Imports System.IO
 
@@ -48,11 +49,18 @@ Public Class ServiceController : Implements IDisposable
     End Sub
 
     Public Sub Start()
-        File.WriteAllText(ServiceFile(), ServiceControllerStatus.Running.ToString())
+        WriteStatus(ServiceControllerStatus.Running)
     End Sub
 
     Public Sub [Stop]()
-        File.WriteAllText(ServiceFile(), ServiceControllerStatus.Stopped.ToString())
+        WriteStatus(ServiceControllerStatus.Stopped)
+    End Sub
+
+    ''' <summary>
+    ''' 状態を書く(読み取り専用のサービスファイルは応答しないサービスで、状態はそのまま)
+    ''' </summary>
+    Private Sub WriteStatus(ByVal Status As ServiceControllerStatus)
+        If ((File.GetAttributes(ServiceFile()) And FileAttributes.ReadOnly) = 0) Then File.WriteAllText(ServiceFile(), Status.ToString())
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -5,6 +5,9 @@ Imports WlaSystem.Common
 
 Namespace IO.Windows
 Public Class CServiceController : Implements IDisposable
+    ''' <summary>状態が変わるまで待つ最大秒数(サービス制御マネージャーの応答待ちと同じ30秒)</summary>
+    Const mcintWaitSeconds As Integer = 30
+
     Private mobjService As ServiceController
 
     Sub New(ByVal ServiceName As String)
@@ -29,16 +32,20 @@ Public Class CServiceController : Implements IDisposable
                 Case DalrivoWlaServiceControl.ServiceStart
                     If (Me.GetStatus() = DalrivoWlaServiceStatus.Stopped) Then
                         Me.ServiceStart()
-                        ' Polls every 10 ms with no timeout, so the call blocks until Running is
-                        ' reached; a service that never gets there keeps this loop running.
+                        ' Polls every 10 ms until Running is reached; a service that does not get
+                        ' there within the wait is reported as an error.
+                        Dim objWatch As Stopwatch = Stopwatch.StartNew()
                         Do While Me.GetStatus() <> DalrivoWlaServiceStatus.Running
+                            If (objWatch.Elapsed.TotalSeconds >= mcintWaitSeconds) Then Throw New TimeoutException("サービスが開始しませんでした。")
                             Threading.Thread.Sleep(10)
                         Loop
                     End If
                 Case DalrivoWlaServiceControl.ServiceStop
                     If (Me.GetStatus() = DalrivoWlaServiceStatus.Running) Then
                         Me.ServiceStop()
+                        Dim objWatch As Stopwatch = Stopwatch.StartNew()
                         Do While Me.GetStatus() <> DalrivoWlaServiceStatus.Stopped
+                            If (objWatch.Elapsed.TotalSeconds >= mcintWaitSeconds) Then Throw New TimeoutException("サービスが停止しませんでした。")
                             Threading.Thread.Sleep(10)
                         Loop
                     End If
