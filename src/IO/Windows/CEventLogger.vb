@@ -113,6 +113,7 @@ Public Class CEventLogger : Inherits MarshalByRefObject
                 ' The category value is also written as the event's category number, so it must
                 ' fit in a Short.
                 objSlEvtLog.WriteEntry(EventString, oEL, Id, CShort(EventLogCategory), rawData)
+                objSlEvtLog.Dispose()
 
             Catch ex As ComponentModel.Win32Exception When ex.NativeErrorCode = 1502 ' WriteEntry する先の登録サイズが満杯であることを示すエラーコード
 
@@ -156,8 +157,9 @@ Public Class CEventLogger : Inherits MarshalByRefObject
                     intWait += 1
                 Loop
 
-                ' When the tries run out, the original full-log exception is wrapped and thrown.
-                If intWait >= 100 Then
+                ' When the tries run out without a write, the original full-log exception is
+                ' wrapped and thrown.
+                If (blnResult = False) Then
                     Throw New CException(ex, DalrivoWlaRetrnCode.ErrorLogOutput)
                 End If
 
