@@ -60,7 +60,8 @@ Public Class ServiceController : Implements IDisposable
     ''' 状態を書く(読み取り専用のサービスファイルは応答しないサービスで、状態はそのまま)
     ''' </summary>
     Private Sub WriteStatus(ByVal Status As ServiceControllerStatus)
-        If ((File.GetAttributes(ServiceFile()) And FileAttributes.ReadOnly) = 0) Then File.WriteAllText(ServiceFile(), Status.ToString())
+        Dim strFile As String = ServiceFile()
+        If ((File.GetAttributes(strFile) And FileAttributes.ReadOnly) = 0) Then File.WriteAllText(strFile, Status.ToString())
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
