@@ -1,19 +1,8 @@
 Option Explicit On
 
 Imports System.Runtime.InteropServices
-Imports WlaSystem.IO.WatchLogger.Communication.Nfc
 
 Namespace IO.WatchLogger.Communication.Nfc.FeliCa
-
-#Region "フェリカライブラリ DLL 構造体"
-
-#Region "－－FeliCaLib内で使用する構造体－－"
-
-#End Region
-
-#End Region ' フェリカライブラリ DLL 構造体
-
-End Namespace
 
 ''' <summary>
 ''' Holds the pinned handles for the reader calls as shared fields, one set for the whole process.
@@ -46,3 +35,5 @@ Friend Class SHandleContainer
 #End Region
 
 End Class
+
+End Namespace
