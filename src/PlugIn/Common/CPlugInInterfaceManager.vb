@@ -72,9 +72,8 @@ Public Class CPlugInInterfaceManager
         Try
 
             'デバッグ実行時、デフォルトでは検索するフォルダがbin\Debug\になってしまう不具合を回避するため、実行中のDLLファイルの場所を取得する
-            Dim strHereFolderName As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
             ' Plug-ins are searched only in this assembly's own folder, not its subfolders.
-            Dim pluginFolder As String = strHereFolderName
+            Dim pluginFolder As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
             If (Not Directory.Exists(pluginFolder)) Then
                 Throw New ApplicationException("プラグインフォルダ""" & pluginFolder & """が見つかりませんでした。")
             End If
