@@ -9,7 +9,7 @@ Public Class CSerialPortManager
     ''' </summary>
     Public Function GetSerialPort() As Integer
 
-        Dim lng As Long
+        Dim lngCOM As Long
         Dim strCOM As String = ""
 
         Dim objWMIService As Object
@@ -29,13 +29,13 @@ Public Class CSerialPortManager
                     strCOM = Mid(item.Name, InStr(item.Name, "(COM") + 1, 10)
                     strCOM = Replace(Left(strCOM, Len(strCOM) - 1), "COM", "")
                     If IsNumeric(strCOM) = True Then
-                        lng = CLng(strCOM)
+                        lngCOM = CLng(strCOM)
                     End If
                     Exit For
                 End If
             Next
 
-            Return CInt(lng)
+            Return CInt(lngCOM)
 
         Catch ex As Exception
             Return -1
