@@ -55,7 +55,7 @@ Public Class CEventLogger : Inherits MarshalByRefObject
 
         Dim rawData() As Byte = Nothing
 
-        Dim oEL As EventLogEntryType = EventLogEntryType.Information
+        Dim useEntryType As EventLogEntryType = EventLogEntryType.Information
 
         Dim objSrvc As New CServiceController("Eventlog")
 
@@ -89,17 +89,17 @@ Public Class CEventLogger : Inherits MarshalByRefObject
             ' number is still passed separately.
             Select Case EventLogCategory
                 Case DalrivoWlaEventLogCategory.Information
-                    oEL = EventLogEntryType.Information
+                    useEntryType = EventLogEntryType.Information
                 Case DalrivoWlaEventLogCategory.Warning
-                    oEL = EventLogEntryType.Warning
+                    useEntryType = EventLogEntryType.Warning
                 Case DalrivoWlaEventLogCategory.DataUpdate
-                    oEL = EventLogEntryType.Information
+                    useEntryType = EventLogEntryType.Information
                 Case DalrivoWlaEventLogCategory.DataImports
-                    oEL = EventLogEntryType.SuccessAudit
+                    useEntryType = EventLogEntryType.SuccessAudit
                 Case DalrivoWlaEventLogCategory.DataExports
-                    oEL = EventLogEntryType.Warning
+                    useEntryType = EventLogEntryType.Warning
                 Case DalrivoWlaEventLogCategory.SystemError
-                    oEL = EventLogEntryType.Error
+                    useEntryType = EventLogEntryType.Error
             End Select
 
 
@@ -112,7 +112,7 @@ Public Class CEventLogger : Inherits MarshalByRefObject
 
                 ' The category value is also written as the event's category number, so it must
                 ' fit in a Short.
-                objSlEvtLog.WriteEntry(EventString, oEL, Id, CShort(EventLogCategory), rawData)
+                objSlEvtLog.WriteEntry(EventString, useEntryType, Id, CShort(EventLogCategory), rawData)
                 objSlEvtLog.Dispose()
 
             Catch ex As ComponentModel.Win32Exception When ex.NativeErrorCode = 1502 ' WriteEntry する先の登録サイズが満杯であることを示すエラーコード
@@ -143,7 +143,7 @@ Public Class CEventLogger : Inherits MarshalByRefObject
 
                         Dim objSlEvtLog As New EventLog(mstrLogName)
                         objSlEvtLog.Source = SourceName
-                        objSlEvtLog.WriteEntry(EventString, oEL, Id, CShort(EventLogCategory), rawData)
+                        objSlEvtLog.WriteEntry(EventString, useEntryType, Id, CShort(EventLogCategory), rawData)
                         objSlEvtLog.Dispose()
 
                         blnResult = True
